@@ -6,12 +6,14 @@ Public Class FileSystemObject
 
     Public Function GetBaseName(Cesta As String) As String
         Dim jmeno As String = Nazev(Cesta)
-        Return If(jmeno.Contains("."), jmeno.Substring(0, jmeno.LastIndexOf("."c)), jmeno)
+        Dim tecka As Integer = jmeno.LastIndexOf("."c)
+        Return If(tecka < 0, jmeno, jmeno.Substring(0, tecka))
     End Function
 
     Public Function GetExtensionName(Cesta As String) As String
         Dim jmeno As String = Nazev(Cesta)
-        Return If(jmeno.Contains("."), jmeno.Substring(jmeno.LastIndexOf("."c) + 1), "")
+        Dim tecka As Integer = jmeno.LastIndexOf("."c)
+        Return If(tecka < 0, "", jmeno.Substring(tecka + 1))
     End Function
 
     ' The root keeps its separator ("C:\", "/"); a path without a folder has no parent.
