@@ -13,8 +13,12 @@ Public Class LauncherTests
         Dim launcher As Process = Process.Start(info)
         Dim vystup = launcher.StandardOutput.ReadToEndAsync()
         For Each krok In If(Kroky.Length > 0, {"search --sync --name Zvolte sleep 1"}.Concat(Kroky), Kroky)
-            Dim xdotool As Process = Process.Start("timeout", "30 xdotool " & krok)
-            xdotool.WaitForExit()
+            ' A search fails with BadWindow when a window closes under it; it is then tried again.
+            Dim xdotool As Process
+            Do
+                xdotool = Process.Start("timeout", "30 xdotool " & krok)
+                xdotool.WaitForExit()
+            Loop While xdotool.ExitCode = 1 AndAlso krok.StartsWith("search")
             Assert.Equal(0, xdotool.ExitCode)
         Next
         Assert.True(launcher.WaitForExit(30000))
