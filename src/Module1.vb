@@ -6,9 +6,7 @@ Module Module1
     ''' </summary>
     Function FileEx(Soubor As String) As Integer
         On Error GoTo L0
-        Dim atr As Integer
-        Dim x As Integer = 0
-        atr = GetAttr(Soubor)
+        GetAttr(Soubor)
         FileEx = 1
         Exit Function
 L0:
