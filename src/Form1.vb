@@ -5,8 +5,7 @@ Public Class Form1
             ' The setting is cleared first, so a cancelled or failed start leaves no earlier path
             ' behind.
             SaveSetting("PasportVO", "Edit", "OtevritSoubor", "")
-            Dim soubor As String = ""
-            soubor = Command()
+            Dim soubor As String = Command()
             ' A quoted path such as "C:\a b.pvo" loses its first and last character, so the rest
             ' of the code sees a bare path.
             If Mid(soubor, 1, 1) = """" Then soubor = Mid(soubor, 2, Len(soubor) - 2)
